@@ -165,6 +165,7 @@ Partial Class Form1
         Me.lblDate.Size = New System.Drawing.Size(74, 24)
         Me.lblDate.TabIndex = 0
         Me.lblDate.Text = "Label1"
+        Me.lblDate.UseCompatibleTextRendering = True
         '
         'lblTime
         '
@@ -177,6 +178,7 @@ Partial Class Form1
         Me.lblTime.Size = New System.Drawing.Size(74, 24)
         Me.lblTime.TabIndex = 1
         Me.lblTime.Text = "Label2"
+        Me.lblTime.UseCompatibleTextRendering = True
         '
         'ProgressBar1
         '

@@ -218,7 +218,7 @@ Public Class Form1
             ' ExtractToDirectory throws when a target file already exists, so an old tenmaster.csv
             ' must be removed before extraction.
             If File.Exists(WorkFolder & "tenmaster.csv") Then File.Delete(WorkFolder & "tenmaster.csv")
-            Dim url = "https://www.ten-ten.org/download/tenmaster.csv.zip"
+            Dim url = DataUrl
             Dim frm As frmFileDonwloader = New frmFileDonwloader
 
             frm.execute(url, WorkFolder & "tenmaster.csv.zip", Me)
@@ -253,6 +253,7 @@ Public Class Form1
         Dim dt = data.GetDataTable(sql, "member")
         If dt.Rows.Count = 0 Then
             FirstTime()
+            data.OpenConnection()
         End If
 
 

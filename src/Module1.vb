@@ -11,6 +11,10 @@ Module Module1
     Public DBFILE As String = WorkFolder & "mlup1.db"
     Public WFILE As String = WorkFolder & "mlup.t"
     Public data As SQLiteData
+    ''' <summary>
+    ''' Where the roster is downloaded from: MLUP_DATA_URL when it is set, else the club's server.
+    ''' </summary>
+    Public DataUrl As String = If(Environment.GetEnvironmentVariable("MLUP_DATA_URL"), "https://www.ten-ten.org/download/tenmaster.csv.zip")
 
     Public UserExpireDate As String = ""
 
@@ -31,7 +35,7 @@ Module Module1
         Try
             ' Any failure to ping, such as no network or an unresolved host, counts as no
             ' connection.
-            Return My.Computer.Network.Ping("ten-ten.org")
+            Return My.Computer.Network.Ping(New Uri(DataUrl).Host)
         Catch
             Dim bypass = False
             Return bypass

@@ -1,0 +1,1 @@
+CREATE TABLE members (ten INTEGER, callsign TEXT, name TEXT, expire TEXT, status INTEGER, qth TEXT);
