@@ -480,7 +480,8 @@ Public Class Form1
         Next
         data.CloseConnection()
         Dim dlg As New SaveFileDialog
-        Dim exportFile = "c:\win1010\1010.txt"
+        ' Off Windows the backslashes become the system's separator, so the folder sits below the working folder.
+        Dim exportFile = "c:\win1010\1010.txt".Replace("\"c, Path.DirectorySeparatorChar)
         ' File.Move fails when the target exists, so the old backup is removed before the current
         ' file becomes the new backup.
         If File.Exists(exportFile & ".bak") Then File.Delete(exportFile & ".bak")
