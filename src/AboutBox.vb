@@ -6,7 +6,7 @@ Public Class AboutBox
     Public Sub New(StationCall As String)
         InitializeComponent()
         Me.Text = "About " & Application.ProductName
-        lblProduct.Text = Application.ProductName & " " & Application.ProductVersion
+        lblProduct.Text = Application.ProductName & " " & My.Application.Info.Version.ToString
         lblStation.Text = StationCall
     End Sub
 End Class
