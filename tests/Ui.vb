@@ -4,14 +4,13 @@ Imports System.Threading
 Imports mlup
 
 ''' <summary>
-''' Runs a test's steps the way the program runs: on a thread of their own with a message loop,
+''' Runs a test's steps the way the program runs: on a thread with a message loop, with
 ''' Module1 pointed at a fresh work folder and the roster at the club server's stand-in. It answers
 ''' the dialogs the steps open: an InputBox with the next of Answers, the colour dialog with
 ''' PickColor, and a MessageBox or the About box by noting its text in Seen.
 ''' </summary>
 Module Ui
-    Public ReadOnly ServerUrl As String = "http://127.0.0.1:8017/download/tenmaster.csv.zip"
-    Private ReadOnly Server As Net.HttpListener = ClubServer.ClubServer.Start("8017")
+    Public ReadOnly ServerUrl As String = ClubServer.ClubServer.Start("8017").Prefixes.First() & "download/tenmaster.csv.zip"
     Private ReadOnly Work As BlockingCollection(Of Action) = StartUiThread()
     Public Answers As New Queue(Of String)
     Public Seen As New List(Of String)
@@ -24,7 +23,7 @@ Module Ui
         WorkFolder = folder
         DBFILE = folder & "mlup1.db"
         WFILE = folder & "mlup.t"
-        DataUrl = If(Server.IsListening, ServerUrl, "")
+        DataUrl = ServerUrl
         Answers.Clear()
         Seen.Clear()
         Dim failure As Exception = Nothing
