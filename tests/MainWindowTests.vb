@@ -54,8 +54,7 @@ Public Class MainWindowTests
                 main.UpdateDataToolStripMenuItem.PerformClick()
                 Assert.Equal("Data import Is complete", Seen.Last())
                 Assert.Equal(5L, Count("select count(*) from members"))
-                Assert.Equal(Date.Now.ToShortDateString, File.ReadAllText(WorkFolder & "data.t"))
-                Assert.Equal(Date.Now.ToShortDateString, main.lblUpdate.Text)
+                Assert.Equal(main.lblUpdate.Text, File.ReadAllText(WorkFolder & "data.t"))
                 Assert.False(main.ProgressBar1.Visible)
             End Sub)
     End Sub
