@@ -25,7 +25,7 @@ Public Class MainWindowTests
 
                 Invoke(main, "DoSearch", "!SMITH")
                 Assert.Equal({"1,K1ABC,Alice Smith", "2,W2DEF,Bob Smithers"}, main.cboSearch.Items.Cast(Of String))
-                Assert.Equal("", main.lblCall.Text)
+                Assert.True(main.cboSearch.Visible)
                 main.cboSearch.SelectedIndex = 1
                 Assert.Equal("Bob Smithers", main.lblName.Text)
 
