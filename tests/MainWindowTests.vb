@@ -3,8 +3,6 @@ Imports System.Reflection
 Imports mlup
 
 Public Class MainWindowTests
-    Private Const Unreachable = "http://unreachable.invalid/download/tenmaster.csv.zip"
-
     <Fact>
     Sub Search_FindsByCallsignNumberOrNamePart_AndSaysWhenNothingMatches()
         Ui.Run(

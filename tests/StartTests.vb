@@ -31,7 +31,7 @@ Public Class StartTests
             Sub()
                 Seed("2", "1|K1ABC|Alice Smith|2025-06-30|1|Hartford CT", "2|W2DEF|Bob Smithers|2026-01-31|4|Troy, NY")
                 File.WriteAllText(WorkFolder & "data.t", "1/2/2026")
-                DataUrl = "http://unreachable.invalid/download/tenmaster.csv.zip"
+                DataUrl = Unreachable
                 Dim main = Start()
                 Assert.Equal("1/2/2026", main.lblUpdate.Text)
                 Assert.Equal("2", main.UserTenTen)
@@ -69,7 +69,7 @@ Public Class StartTests
                     data.OpenConnection()
                     data.ExecuteNonQuery("alter table members drop column qth")
                     data.CloseConnection()
-                    If Not reachable Then DataUrl = "http://unreachable.invalid/download/tenmaster.csv.zip"
+                    If Not reachable Then DataUrl = Unreachable
                     Start()
                     Assert.True(data.CheckForColumn("qth", "members"))
                     If reachable Then

@@ -10,6 +10,7 @@ Imports mlup
 ''' PickColor, and a MessageBox or the About box by noting its text in Seen.
 ''' </summary>
 Module Ui
+    Public Const Unreachable = "http://unreachable.invalid/download/tenmaster.csv.zip"
     Public ReadOnly ServerUrl As String = ClubServer.ClubServer.Start("8017").Prefixes.First() & "download/tenmaster.csv.zip"
     Private ReadOnly Work As BlockingCollection(Of Action) = StartUiThread()
     Public Answers As New Queue(Of String)
