@@ -96,13 +96,12 @@ Public Class Form1
             data.ExecuteNonQuery(sql)
             If HaveInternetConnection() Then
                 Me.Cursor = Cursors.WaitCursor
-                FetchData()
-                ImportData(WorkFolder & "tenmaster.csv")
+                Dim imported = FetchData() AndAlso ImportData(WorkFolder & "tenmaster.csv")
                 IO.File.Delete(WorkFolder & "tenmaster.csv")
                 IO.File.Delete(WorkFolder & "tenmaster.csv.zip")
                 ProgressBar1.Value = 0
                 Me.Cursor = Cursors.Default
-                MessageBox.Show(Me, "Data import Is complete")
+                If imported Then MessageBox.Show(Me, "Data import Is complete")
             Else
                 Dim strError = "An internet connection to the Ten-Ten International server Is Not available at this time.  Please try again later"
                 MessageBox.Show(Me, strError, "Network Connection", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -118,8 +117,7 @@ Public Class Form1
     Private Sub FirstTime()
         Dim strmessage = "This appears To be the first time this program has run On this device.  Please standby While we download And populate the data."
         MessageBox.Show(Me, strmessage)
-        FetchData()
-        ImportData(WorkFolder & "tenmaster.csv")
+        If FetchData() Then ImportData(WorkFolder & "tenmaster.csv")
         IO.File.Delete(WorkFolder & "tenmaster.csv")
         IO.File.Delete(WorkFolder & "tenmaster.csv.zip")
         Dim s As String
@@ -132,7 +130,10 @@ Public Class Form1
         ProgressBar1.Value = 0
     End Sub
 
-    Private Sub ImportData(v As String)
+    ''' <summary>
+    ''' Returns False when a line can't be imported; the roster from before is then put back.
+    ''' </summary>
+    Private Function ImportData(v As String) As Boolean
         Dim tenten As String
         Dim callsign As String
         Dim expire As String
@@ -147,10 +148,11 @@ Public Class Form1
         Dim line As String = ""
         Dim qth As String
         ' The connection is closed and the file deleted so each import replaces the whole roster
-        ' instead of adding to it.
+        ' instead of adding to it; a copy in DBFILE.bak lets a failed import put the old roster back.
         data.CloseConnection()
         data = Nothing
         If File.Exists(DBFILE) Then
+            File.Copy(DBFILE, DBFILE & ".bak", True)
             File.Delete(DBFILE)
         End If
 
@@ -165,7 +167,7 @@ Public Class Form1
         data.ExecuteNonQuery(sql)
         Try
             ' Every imported line needs at least 19 pipe-separated fields; a shorter one throws,
-            ' and the Catch below then ends the import before COMMIT.
+            ' and the Catch below then rolls the import back and restores the roster from before.
             For Each line In content
                 ' Lines beginning with this text are not imported.
                 If Not line.StartsWith("member@mail.example") Then
@@ -193,9 +195,13 @@ Public Class Form1
             data.CloseConnection()
         Catch ex As Exception
             MessageBox.Show(" an Error has ooccured" & vbCrLf & line)
+            data.ExecuteNonQuery("ROLLBACK")
+            data.CloseConnection()
+            File.Copy(DBFILE & ".bak", DBFILE, True)
+            Return False
         End Try
-
-    End Sub
+        Return True
+    End Function
 
     ''' <summary>
     ''' Field 9, with quotes removed and trimmed, is preferred; when it comes out empty, for example
@@ -212,7 +218,10 @@ Public Class Form1
         Return s
     End Function
 
-    Private Sub FetchData()
+    ''' <summary>
+    ''' Returns True once the roster is downloaded and extracted; on failure the message is shown here.
+    ''' </summary>
+    Private Function FetchData() As Boolean
         Try
             Me.Cursor = Cursors.AppStarting
             ' ExtractToDirectory throws when a target file already exists, so an old tenmaster.csv
@@ -231,13 +240,14 @@ Public Class Form1
             DataUpdate = IO.File.GetCreationTime(WorkFolder & "tenmaster.csv").ToShortDateString
             ' Saved so Form1_Load can show the last update date on the next start.
             IO.File.WriteAllText(WorkFolder & "data.t", DataUpdate)
+            FetchData = True
         Catch ex As Exception
             MessageBox.Show("An exception has occured in the fetchdata Subroutine" & vbCrLf & ex.Message, "Excpetion Error", MessageBoxButtons.OK, MessageBoxIcon.Hand)
-
+            FetchData = False
         End Try
 
         Me.Cursor = Cursors.Default
-    End Sub
+    End Function
 
     Private Sub Timer1_Tick(sender As Object, e As EventArgs) Handles Timer1.Tick
         ' Both labels show UTC and refresh on each timer tick.
@@ -285,14 +295,13 @@ Public Class Form1
         If HaveInternetConnection() Then
             ProgressBar1.Visible = True
             Me.Cursor = Cursors.WaitCursor
-            FetchData()
-            ImportData(WorkFolder & "tenmaster.csv")
+            Dim imported = FetchData() AndAlso ImportData(WorkFolder & "tenmaster.csv")
             IO.File.Delete(WorkFolder & "tenmaster.csv")
             IO.File.Delete(WorkFolder & "tenmaster.csv.zip")
             ProgressBar1.Value = 0
             ProgressBar1.Visible = False
             Me.Cursor = Cursors.Default
-            MessageBox.Show(Me, "Data import Is complete")
+            If imported Then MessageBox.Show(Me, "Data import Is complete")
         Else
             Dim strError = "An internet connection to the Ten-Ten International server Is Not available at this time.  Please try again later"
             MessageBox.Show(Me, strError, "Network Connection", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -482,6 +491,7 @@ Public Class Form1
         Dim dlg As New SaveFileDialog
         ' Off Windows the backslashes become the system's separator, so the folder sits below the working folder.
         Dim exportFile = "c:\win1010\1010.txt".Replace("\"c, Path.DirectorySeparatorChar)
+        Directory.CreateDirectory(Path.GetDirectoryName(exportFile))
         ' File.Move fails when the target exists, so the old backup is removed before the current
         ' file becomes the new backup.
         If File.Exists(exportFile & ".bak") Then File.Delete(exportFile & ".bak")

@@ -24,6 +24,8 @@ Friend Class SQLiteData
 
     End Sub
     Public Sub OpenConnection()
+        ' A connection still open is closed first, so no earlier one keeps the database file open.
+        CloseConnection()
         cnn = New SQLiteConnection(ConnectionString)
         cnn.Open()
         isOpen = True
@@ -134,8 +136,8 @@ Friend Class SQLiteData
     Public Sub CreateDatabase(ByVal db As String)
         cnn = New SQLiteConnection(db)
         OpenConnection()
-        ' mlup.sql is read from the current working directory, and a missing file throws here.
-        Dim createstring As String = System.IO.File.ReadAllText("mlup.sql")
+        ' mlup.sql is read from the folder that holds the program, whatever the working directory is.
+        Dim createstring As String = System.IO.File.ReadAllText(Path.Combine(Path.GetDirectoryName(GetType(SQLiteData).Assembly.Location), "mlup.sql"))
         ExecuteNonQuery(createstring)
 
         ' Closed again so later calls open their own connection on demand.

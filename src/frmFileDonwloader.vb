@@ -11,16 +11,16 @@ Public Class frmFileDonwloader
     Public Finished As Boolean = False
     Dim StartTime As Date
     Private WithEvents wc As New WebClient
-    Private mtotalbytes As Integer = 0
-    Private mBytes As Integer = 0
+    Private mtotalbytes As Long = 0
+    Private mBytes As Long = 0
     Private mTransferSpeed As Long
     Private mTimeRemaining As Long
 
-    Property TotalBytes As Integer
+    Property TotalBytes As Long
         Get
             Return mtotalbytes
         End Get
-        Set(value As Integer)
+        Set(value As Long)
             ' The label is rewritten only when the total changes, since progress events keep
             ' repeating the same total.
             If Not value = mtotalbytes Then
@@ -31,11 +31,11 @@ Public Class frmFileDonwloader
             End If
         End Set
     End Property
-    Property Bytes As Integer
+    Property Bytes As Long
         Get
             Return mBytes
         End Get
-        Set(value As Integer)
+        Set(value As Long)
             Dim RemainingBytes As Long
             mBytes = value
             lblDownload.Text = mBytes.ToString
@@ -43,7 +43,8 @@ Public Class frmFileDonwloader
             ' gives 50000 B/s, and 1000000 bytes left then takes 20 s.
             RemainingBytes = mtotalbytes - mBytes
             Dim Duration As TimeSpan = Date.Now.Subtract(StartTime)
-            Me.TransferSpeed = Convert.ToInt64(mBytes / Duration.TotalSeconds)
+            ' Before the clock has moved past StartTime the speed is left as it was.
+            If Duration.TotalSeconds > 0 Then Me.TransferSpeed = Convert.ToInt64(mBytes / Duration.TotalSeconds)
             ' A zero speed would divide by zero, so time left shows 0.
             If mTransferSpeed > 0 Then
                 Me.TimeRemaining = Convert.ToInt64(RemainingBytes / mTransferSpeed)

@@ -34,7 +34,7 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
-    Sub UpdateData_ReplacesRosterWhenServerAnswers_AndChangesNothingWhenNot()
+    Sub UpdateData_ReplacesRosterWhenServerAnswers_AndKeepsItWhenNotOrWhenTheDownloadFails()
         Ui.Run(
             Sub()
                 Dim main = StartWithRoster()
@@ -54,6 +54,23 @@ Public Class MainWindowTests
                 Assert.Equal(5L, Count("select count(*) from members"))
                 Assert.Equal(main.lblUpdate.Text, File.ReadAllText(WorkFolder & "data.t"))
                 Assert.False(main.ProgressBar1.Visible)
+
+                DataUrl = ServerUrl.Replace("tenmaster.csv.zip", "missing.zip")
+                main.UpdateDataToolStripMenuItem.PerformClick()
+                Assert.StartsWith("An exception has occured in the fetchdata Subroutine", Seen.Last())
+                Assert.Equal(5L, Count("select count(*) from members"))
+
+                DataUrl = ServerUrl
+                Dim roster = Path.Combine(Path.GetDirectoryName(GetType(ClubServer.ClubServer).Assembly.Location), "tenmaster.csv")
+                Dim served = File.ReadAllText(roster)
+                File.AppendAllText(roster, vbLf)
+                Try
+                    main.UpdateDataToolStripMenuItem.PerformClick()
+                Finally
+                    File.WriteAllText(roster, served)
+                End Try
+                Assert.StartsWith(" an Error has ooccured", Seen.Last())
+                Assert.Equal(5L, Count("select count(*) from members"))
             End Sub)
     End Sub
 
@@ -62,7 +79,6 @@ Public Class MainWindowTests
         Ui.Run(
             Sub()
                 Dim main = StartWithRoster()
-                Environment.CurrentDirectory = WorkFolder
                 Directory.CreateDirectory("c:/win1010")
                 File.WriteAllText("c:/win1010/1010.txt", "before")
                 main.Export1010txtToolStripMenuItem.PerformClick()

@@ -20,7 +20,7 @@ Module Ui
     Sub Run(steps As Action)
         Dim folder = Path.Combine(Path.GetTempPath(), "mlup-tests", Guid.NewGuid().ToString()) & Path.DirectorySeparatorChar
         Directory.CreateDirectory(folder)
-        Environment.CurrentDirectory = Path.GetDirectoryName(GetType(Ui).Assembly.Location)
+        Environment.CurrentDirectory = folder
         WorkFolder = folder
         DBFILE = folder & "mlup1.db"
         WFILE = folder & "mlup.t"
