@@ -1,4 +1,3 @@
-Imports System.IO.Compression
 Imports System.Text
 
 Module Module1
@@ -37,8 +36,7 @@ Module Module1
             ' connection.
             Return My.Computer.Network.Ping(New Uri(DataUrl).Host)
         Catch
-            Dim bypass = False
-            Return bypass
+            Return False
         End Try
     End Function
 End Module
