@@ -67,10 +67,9 @@ Public Class Form1
         End If
 
 
-        ' Top of form1_load
         If Not Directory.Exists(WorkFolder) Then Directory.CreateDirectory(WorkFolder)
         If File.Exists(WorkFolder & "mlup_mlup") Then
-            File.Delete(workFolder & "mlup_mlup")
+            File.Delete(WorkFolder & "mlup_mlup")
         End If
 
         data = New SQLiteData(DBFILE)
@@ -133,7 +132,7 @@ Public Class Form1
     ''' <summary>
     ''' Returns False when a line can't be imported; the roster from before is then put back.
     ''' </summary>
-    Private Function ImportData(v As String) As Boolean
+    Private Function ImportData(csvFile As String) As Boolean
         Dim tenten As String
         Dim callsign As String
         Dim expire As String
@@ -143,7 +142,7 @@ Public Class Form1
 
         Dim sql As String
         ProgressBar1.Value = 0
-        Dim content = IO.File.ReadAllLines(v)
+        Dim content = IO.File.ReadAllLines(csvFile)
         ProgressBar1.Maximum = content.Length
         Dim line As String = ""
         Dim qth As String
@@ -227,10 +226,9 @@ Public Class Form1
             ' ExtractToDirectory throws when a target file already exists, so an old tenmaster.csv
             ' must be removed before extraction.
             If File.Exists(WorkFolder & "tenmaster.csv") Then File.Delete(WorkFolder & "tenmaster.csv")
-            Dim url = DataUrl
             Dim frm As frmFileDonwloader = New frmFileDonwloader
 
-            frm.execute(url, WorkFolder & "tenmaster.csv.zip", Me)
+            frm.execute(DataUrl, WorkFolder & "tenmaster.csv.zip", Me)
             ' DoEvents keeps the form responsive while this method waits for the downloader to
             ' report it has finished.
             Do While Not frm.Finished
